@@ -54,7 +54,7 @@ Public Class LineDisplay
             Next
             ' Static keeps the previous paint time between calls, so FPS is measured from one
             ' paint to the next.
-            Static x = Now
+            Static x As Date = Now
             ' Reset so the counter is drawn in plain pixels, not scaled and shifted to mid-height.
             .ResetTransform()
             .DrawString(Math.Round(1000 / (Now - x).TotalMilliseconds, 1) & " FPS", Font, Brushes.White, 0, 0)
