@@ -1,5 +1,4 @@
 Imports System.Reflection
-Imports LineArt
 
 Public Class LineArtTests
 
