@@ -30,7 +30,9 @@ Public Class LineDisplay
 
         With g
             .SmoothingMode = SmoothingMode.AntiAlias
-            .Transform = New Matrix(0.65, 0, 0, 0.65, Width * 0.025, Height / 2)
+            Dim m = New Matrix(0.65, 0, 0, 0.65, Width * 0.025, Height / 2)
+            .Transform = m
+            m.Dispose()
 
             .Clear(Color.Black)
             Dim XScale = Height / points
@@ -47,11 +49,14 @@ Public Class LineDisplay
                 Dim c = New Pen(Color.FromArgb((Sin((3 * i * Math.PI) / (2 * points)) + 1) * 255 / 2, ColorTransition.GetFrame(t + i * 100, TransitionLength)))
 
                 .DrawLine(c, CInt(i * YScale), CInt((((h / 2) - 10) * y1)), CInt((w / 2) + i * YScale), CInt(((10 - (h / 2)) * y1)))
+                c.Dispose()
 
 
                 pen.SetLineCap(LineCap.Round, LineCap.Round, DashCap.Round)
                 .DrawLine(pen, CInt(i * YScale), CInt((((h / 2) - 10) * y1)), CInt((i + 1) * YScale), CInt((((h / 2) - 10) * Sin(2 * Math.PI * (1 / w) * (i + 1) * YScale + p))))
             Next
+            pen.Dispose()
+            b.Dispose()
             ' Static keeps the previous paint time between calls, so FPS is measured from one
             ' paint to the next.
             Static x As Date = Now
