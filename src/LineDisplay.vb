@@ -22,6 +22,8 @@ Public Class LineDisplay
     End Sub
     Protected Overrides Sub OnPaint(ByVal e As PaintEventArgs)
 
+        ' A bitmap needs a width and height of at least 1, and the wave divides by Width - 1.
+        If Width < 2 OrElse Height < 1 Then Return
         Dim bmp = New Bitmap(Width, Height)
         Dim g = Graphics.FromImage(bmp)
         Dim t = watch.ElapsedMilliseconds
