@@ -1,6 +1,6 @@
 Public Class Form1
 
-    Dim formHeight As Object
+    Dim formHeight As Integer
     Const phi As Double = 1.618033988749895
 
     Sub New()
