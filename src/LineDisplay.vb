@@ -37,8 +37,8 @@ Public Class LineDisplay
             m.Dispose()
 
             .Clear(Color.Black)
-            Dim XScale = Height / points
-            Dim YScale = Width / points
+            Dim YScale = Height / points
+            Dim XScale = Width / points
             ' The phase is in radians. With Speed 150 it advances 1.5 per second.
             Dim p = watch.Elapsed.TotalSeconds * Speed / 100
             Dim w = Width - 1
@@ -46,16 +46,16 @@ Public Class LineDisplay
             Dim b = New LinearGradientBrush(New Point(0, 0), New Point(Width * 1.25, 0), ColorTransition.GetFrame(t, TransitionLength), ColorTransition.GetFrame(t + points * 50, TransitionLength))
             Dim pen = New Pen(b, 3)
             For i = 0 To points - 1
-                Dim y1 = Sin(2 * Math.PI * i * YScale / w + p)
+                Dim y1 = Sin(2 * Math.PI * i * XScale / w + p)
                 ' Alpha runs from 0 to 255 along the wave. For i = 0 it is 255 / 2.
                 Dim c = New Pen(Color.FromArgb((Sin((3 * i * Math.PI) / (2 * points)) + 1) * 255 / 2, ColorTransition.GetFrame(t + i * 100, TransitionLength)))
 
-                .DrawLine(c, CInt(i * YScale), CInt((((h / 2) - 10) * y1)), CInt((w / 2) + i * YScale), CInt(((10 - (h / 2)) * y1)))
+                .DrawLine(c, CInt(i * XScale), CInt((((h / 2) - 10) * y1)), CInt((w / 2) + i * XScale), CInt(((10 - (h / 2)) * y1)))
                 c.Dispose()
 
 
                 pen.SetLineCap(LineCap.Round, LineCap.Round, DashCap.Round)
-                .DrawLine(pen, CInt(i * YScale), CInt((((h / 2) - 10) * y1)), CInt((i + 1) * YScale), CInt((((h / 2) - 10) * Sin(2 * Math.PI * (1 / w) * (i + 1) * YScale + p))))
+                .DrawLine(pen, CInt(i * XScale), CInt((((h / 2) - 10) * y1)), CInt((i + 1) * XScale), CInt((((h / 2) - 10) * Sin(2 * Math.PI * (1 / w) * (i + 1) * XScale + p))))
             Next
             pen.Dispose()
             b.Dispose()
