@@ -61,11 +61,11 @@ Public Class LineDisplay
             b.Dispose()
             ' Static keeps the previous paint time between calls, so FPS is measured from one
             ' paint to the next.
-            Static x As Date = Now
+            Static previousPaint As Date = Now
             ' Reset so the counter is drawn in plain pixels, not scaled and shifted to mid-height.
             .ResetTransform()
-            .DrawString(Math.Round(1000 / (Now - x).TotalMilliseconds, 1) & " FPS", Font, Brushes.White, 0, 0)
-            x = Now
+            .DrawString(Math.Round(1000 / (Now - previousPaint).TotalMilliseconds, 1) & " FPS", Font, Brushes.White, 0, 0)
+            previousPaint = Now
 
         End With
         g.Dispose()
